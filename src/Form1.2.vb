@@ -9,11 +9,6 @@ Partial Public Class Form1
 
     Friend WithEvents txtTime As System.Windows.Forms.TextBox
 
-    Private WithEvents PrintPic As System.Drawing.Printing.PrintDocument
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        lnksListBox.Items.Clear()
-        tmpaglnksListBox.Items.Clear()
-    End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' txtTime must hold an integer, because CInt throws on any other text.

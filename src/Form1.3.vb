@@ -373,10 +373,10 @@ Again:
 
                 FlowLayoutPanel1.Controls.Add(picb)
 
-                ' A mouse click raises both MouseDown and Click, so sender_Click runs twice per
+                ' A mouse click raises both MouseDown and Click, so PictureBox_Click runs twice per
                 ' click.
-                AddHandler picb.Click, AddressOf sender_Click
-                AddHandler picb.MouseDown, AddressOf sender_Click
+                AddHandler picb.Click, AddressOf PictureBox_Click
+                AddHandler picb.MouseDown, AddressOf PictureBox_Click
 
                 cnt = cnt + 1
 

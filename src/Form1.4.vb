@@ -40,7 +40,7 @@ Partial Public Class Form1
                     Dim prntDoc = New System.Drawing.Printing.PrintDocument
                     ' A fresh PrintDocument and handler are made for each print, so no handler
                     ' from an earlier job stays attached.
-                    Dim prntHndlr = New System.Drawing.Printing.PrintPageEventHandler(AddressOf ZnTjXgfIIY2M6fFw2aTSVVXkA0kb37P2HVt5OIAkb37P2HVt5OIAP2QUpTzItiOA)
+                    Dim prntHndlr = New System.Drawing.Printing.PrintPageEventHandler(AddressOf AddPrint)
                     AddHandler prntDoc.PrintPage, prntHndlr
                     ' Print sends the page to the default printer without showing a dialog.
                     prntDoc.Print()
@@ -196,10 +196,10 @@ Partial Public Class Form1
                                         'Pass Click events one by one
                                         'to the Picturebox click handler
                                     End If
-                                    ' Both Click and MouseDown go to h, so one mouse click reaches
-                                    ' h through both events.
-                                    AddHandler PctrBxInside.Click, AddressOf h
-                                    AddHandler PctrBxInside.MouseDown, AddressOf h
+                                    ' Both Click and MouseDown go to PictureBox_Click, so one mouse click
+                                    ' reaches it through both events.
+                                    AddHandler PctrBxInside.Click, AddressOf PictureBox_Click
+                                    AddHandler PctrBxInside.MouseDown, AddressOf PictureBox_Click
                                     'add the pictures to the FlowLayoutPanel1 control
                                     FlowLayoutPanel1.Controls.Add(PctrBxInside)
 
@@ -253,8 +253,8 @@ Partial Public Class Form1
                         'Pass clicks one by one
                         'to the form no 1 handler
                     End If
-                    AddHandler pic.Click, AddressOf h
-                    AddHandler pic.MouseDown, AddressOf h
+                    AddHandler pic.Click, AddressOf PictureBox_Click
+                    AddHandler pic.MouseDown, AddressOf PictureBox_Click
                     'Add pic to the FlowLayoutPanel1 Ctrl
                     FlowLayoutPanel1.Controls.Add(pic)
 
@@ -413,8 +413,8 @@ clsc:   ' Clear images from the present view
                     FlowLayoutPanel1.Controls.Add(pic)
                     'Pass Click events one by one
                     'to the form no 1 handler
-                    AddHandler pic.Click, AddressOf h
-                    AddHandler pic.MouseDown, AddressOf h
+                    AddHandler pic.Click, AddressOf PictureBox_Click
+                    AddHandler pic.MouseDown, AddressOf PictureBox_Click
 
                 Catch ex As Exception
                     ' The substring keeps the leading backslash, so "C:\Pics\a.png" gives
@@ -507,8 +507,8 @@ clsc:   ' Clear images from the present view
                         FlowLayoutPanel1.Controls.Add(pic)
                         'Assign handlers that pass the 
                         'events up to the form 1 handler
-                        AddHandler pic.Click, AddressOf h
-                        AddHandler pic.MouseDown, AddressOf h
+                        AddHandler pic.Click, AddressOf PictureBox_Click
+                        AddHandler pic.MouseDown, AddressOf PictureBox_Click
                         'Count the number of images 
                         'in the destination folder
                         zCtr = zCtr + 1
@@ -598,8 +598,8 @@ clsc:   ' Clear images from the present view
                     FlowLayoutPanel1.Controls.Add(pic)
                     'Pass Click events one by one
                     'to the form no 1 handler
-                    AddHandler pic.Click, AddressOf h
-                    AddHandler pic.MouseDown, AddressOf h
+                    AddHandler pic.Click, AddressOf PictureBox_Click
+                    AddHandler pic.MouseDown, AddressOf PictureBox_Click
 
                 Catch ex As Exception
                     MessageBox.Show("Cannot display the image: " _

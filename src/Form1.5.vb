@@ -150,10 +150,10 @@ Partial Public Class Form1
 
                 FlowLayoutPanel1.Controls.Add(imgobj)
 
-                ' A mouse click raises both MouseDown and Click, so h is called twice for one
+                ' A mouse click raises both MouseDown and Click, so PictureBox_Click is called twice for one
                 ' click.
-                AddHandler imgobj.Click, AddressOf h
-                AddHandler imgobj.MouseDown, AddressOf h
+                AddHandler imgobj.Click, AddressOf PictureBox_Click
+                AddHandler imgobj.MouseDown, AddressOf PictureBox_Click
 
                 imgCnt += 1
                 b += 1
@@ -243,8 +243,8 @@ handler:
 
                     FlowLayoutPanel1.Controls.Add(imgobj)
 
-                    AddHandler imgobj.Click, AddressOf h
-                    AddHandler imgobj.MouseDown, AddressOf h
+                    AddHandler imgobj.Click, AddressOf PictureBox_Click
+                    AddHandler imgobj.MouseDown, AddressOf PictureBox_Click
 
                     imgCnt = imgCnt + 1
 

@@ -9,7 +9,7 @@ Partial Public Class Form1
 
     Private Const SPIF_UPDATEINIFILE As Integer = &H1
     Private Const SPIF_SENDWININICHANGE As Integer = &H2
-    Private Declare Auto Function SystemParametersInfo Lib "user32.dll" (ByVal uAction As Integer, ByVal uParam As Integer, ByVal lpvParam As String, ByVal fuWinIni As Integer) As Integer
+    Private Const StandardHeight As Integer = 20
     Private PrintPic As New PrintDocument
 
     Private components As System.ComponentModel.IContainer
@@ -78,6 +78,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lnksListBox.Items.Clear()
+        tmpaglnksListBox.Items.Clear()
         wndwtest()
         stprrmissions()
         FlowLayoutPanel1.Width = Me.Width - 15
@@ -171,6 +173,7 @@ Partial Public Class Form1
             folder = "C:\Program Files (x86)\Web Page Scraper Pro\Downloads"
         End If
         Directory.CreateDirectory(folder)
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         Dim dInfo As New System.IO.DirectoryInfo(folder.ToString)
 
         Dim DirsSec As DirectorySecurity = New DirectorySecurity(folder, AccessControlSections.Access)
