@@ -11,9 +11,8 @@ Partial Public Class Form1
             MsgBox("No icons found!", vbExclamation)
         Else
             For Each ic In FlowLayoutPanel1.Controls
-                ' Only boxes without a border are converted; selected boxes carry Fixed3D and are
-                ' skipped.
-                If ic.borderstyle = BorderStyle.None Then
+                ' Every picture is converted, selected (Fixed3D) or not.
+                If TypeOf ic Is PictureBox Then
                     Dim picb As New PictureBox
                     Dim wnvdir As String = "C:\Program Files\Web Page Scraper Pro\Converted\"
                     ' A "64" in wnvrsn selects the Program Files (x86) folder; any other text
@@ -300,13 +299,13 @@ Again:
                     Continue For
                 End If
 
-                Dim lenminus3 As Int32 = Len(fleNfcnvrt.ToString)
+                Dim lenminus3 As Int32 = Len(fleNfcnvrt.Name)
                 lenminus3 = lenminus3 - 3
 
-                ' Rejoining the first Len-3 and last three characters gives back the entry's text
+                ' Rejoining the first Len-3 and last three characters gives back the file's name
                 ' unchanged. An entry shorter than three characters makes Left throw, which the
                 ' Catch reports.
-                Dim srcfilepath01 As String = Strings.Left(fleNfcnvrt.ToString, lenminus3) + Strings.Right(fleNfcnvrt.ToString, 3).ToString
+                Dim srcfilepath01 As String = Strings.Left(fleNfcnvrt.Name, lenminus3) + Strings.Right(fleNfcnvrt.ToString, 3).ToString
                 ' The extension is taken as the last three characters, so only names ending bmp,
                 ' gif, jpg or png match a save branch below.
                 Dim extension As String = Strings.Right(fleNfcnvrt.ToString, 3)

@@ -559,10 +559,10 @@ clsc:   ' Clear images from the present view
 
         'Set Default Folder
         OpenFileDialog1.Filter = "All Images|*.*"
-        OpenFileDialog1.InitialDirectory = "C:\Program Files\Web Page Scraper Pro\Downloaded\"
+        OpenFileDialog1.InitialDirectory = "C:\Program Files\Web Page Scraper Pro\Downloads\"
 
         If wnvrsn.Text.ToString = "64" Then
-            OpenFileDialog1.InitialDirectory = "C:\Program Files (x86)\Web Page Scraper Pro\Downloaded\"
+            OpenFileDialog1.InitialDirectory = "C:\Program Files (x86)\Web Page Scraper Pro\Downloads\"
         End If
 
         OpenFileDialog1.FileName = ""

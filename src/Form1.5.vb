@@ -71,9 +71,9 @@ Partial Public Class Form1
 
                 ' Cutting and rejoining gives back the same name. For example, "photo.jpg" becomes
                 ' "photo." plus "jpg".
-                Dim Length1 = Len(sFiles.ToString)
+                Dim Length1 = Len(sFiles.Name)
                 Length1 -= 3
-                Dim l7Char1 = Strings.Left(sFiles.ToString, Length1)
+                Dim l7Char1 = Strings.Left(sFiles.Name, Length1)
 
                 Dim r3Name1 = Strings.Right(sFiles.ToString, 3).ToString
                 Dim newnm1 = (l7Char1 & r3Name1.ToString)
@@ -211,7 +211,7 @@ handler:
 
         For Each sFiles In dirInfo.GetFiles
             Dim noSpaces = Trim(VwDwnldsBytypMenu.Text).ToString.ToLower
-            If Strings.Right(sFiles.ToString, 3) = Trim(VwDwnldsBytypMenu.Text.ToString.ToLower) Then
+            If Strings.Right(sFiles.ToString, 3).ToLower = Trim(VwDwnldsBytypMenu.Text.ToString.ToLower) Then
                 fileCnt += 1
             End If
         Next
@@ -436,7 +436,7 @@ L0:
     End Sub
 
     Private Sub xprtAlmMwsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EprtAlMwseMenuItem1.Click
-        xprslctdMenu.PerformClick()
+        xprtAlmenu.PerformClick()
     End Sub
 
     Private Sub CpyMwsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CpyMwsMenu.Click
@@ -451,12 +451,12 @@ L0:
 
 
 ' Removing a control while For Each walks the collection would break the enumerator. After each
-' removal the loop restarts here until no PictureBox is left. Other control types stay and end the
-' loop.
+' removal the loop restarts here until no selected PictureBox is left. Unselected pictures and
+' other control types stay and end the loop.
 ClrAlStart:
 
         For Each cntrl In FlowLayoutPanel1.Controls
-            If TypeOf (cntrl) Is PictureBox Then
+            If TypeOf (cntrl) Is PictureBox AndAlso cntrl.BorderStyle = BorderStyle.Fixed3D Then
                 Threading.Thread.Sleep(1)
                 FlowLayoutPanel1.Controls.Remove(cntrl)
                 Threading.Thread.Sleep(1)

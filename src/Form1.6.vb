@@ -101,6 +101,10 @@ nextfile:
         Process.Start("http://www.vendor.example/WebPageScraperPro.html")
     End Sub
 
+    Private Sub AboutMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem.Click
+        MsgBox(Me.Text)
+    End Sub
+
     Private Sub UnlckMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnlckMenuItem.Click
         Dim obj As New secure1
         obj.Show()
