@@ -47,7 +47,7 @@ Public MustInherit Class FormTest
         Using closer As New Timer With {.Interval = 100}
             AddHandler closer.Tick,
                 Sub()
-                    For Each window As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) seen.Add(f)).ToList()
+                    For Each window As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso seen.Add(f)).ToList()
                         Dim message = window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         said.Add(window.Text & ": " & If(message Is Nothing, String.Join(" ", window.Controls.OfType(Of Label).Select(Function(l) l.Text)), message.GetValue(window)))
                         Dim open = window.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")

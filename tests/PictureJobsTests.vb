@@ -1,0 +1,110 @@
+Public Class PictureJobsTests
+    Inherits FormTest
+
+    Private ReadOnly Export As String = Path.Combine(Work, "Export")
+
+    Private Function Exported() As String()
+        Return Directory.GetFiles(Export).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ClearAllLeavesTheFiles()
+        ShowDownloads("a.png", "b.png")
+        Dim said = Answer(Sub() Form.ClrAlMenu.PerformClick())
+        Assert.Equal({"Operation complete: ALL images cleared away from present view."}, said)
+        Assert.Empty(Pictures())
+        Assert.Equal(2, Directory.GetFiles(Downloads).Length)
+    End Sub
+
+    <Fact>
+    Public Sub ClearSelectedKeepsTheOthers()
+        ShowDownloads("a.png", "b.png")
+        Dim kept = Pictures()(1)
+        Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Answer(Sub() Form.ClrSlctdMenuI.PerformClick())
+        Assert.Equal({kept}, Pictures())
+    End Sub
+
+    <Fact>
+    Public Sub ConvertSelectedSavesInConvertedAndRefusesAnExistingTarget()
+        ShowDownloads("a.png", "b.png")
+        Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Dim said = Answer(Sub() Form.CnvrtComboBox.SelectedIndex = 1)
+        Assert.Equal({"Operation Completed: Conversion complete!"}, said)
+        Assert.Equal({"a.gif"}, Directory.GetFiles(Converted).Select(Function(f) Path.GetFileName(f)))
+        Using saved = Image.FromFile(Path.Combine(Converted, "a.gif"))
+            Assert.Equal(Imaging.ImageFormat.Gif, saved.RawFormat)
+        End Using
+        said = Answer(Sub() Form.CnvrtComboBox.SelectedIndex = 3)
+        Form.CnvrtComboBox.SelectedIndex = -1
+        said.AddRange(Answer(Sub() Form.CnvrtComboBox.SelectedIndex = 1))
+        Assert.Contains(said, Function(s) s.EndsWith(": File already exists!"))
+    End Sub
+
+    <Fact>
+    Public Sub ConvertAllTakesSelectedPicturesToo()
+        ShowDownloads("a.png", "b.png")
+        Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Answer(Sub() Form.CnvrtAlComboBox.SelectedIndex = 0)
+        Assert.Equal({"a.bmp", "b.bmp"}, Directory.GetFiles(Converted).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteSelectedRemovesPictureAndFile()
+        ShowDownloads("a.png", "b.png")
+        Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Form.DltSlctdMenuItem.PerformClick()
+        Assert.Single(Pictures())
+        Assert.Equal({"b.png"}, Directory.GetFiles(Downloads).Select(Function(f) Path.GetFileName(f)))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAllRemovesEveryPictureAndFile()
+        ShowDownloads("a.png", "b.png")
+        Form.DltAlMenuitem.PerformClick()
+        Assert.Empty(Pictures())
+        Assert.Empty(Directory.GetFiles(Downloads))
+    End Sub
+
+    <Fact>
+    Public Sub ExportSelectedCopiesIntoTheChosenFolder()
+        Directory.CreateDirectory(Export)
+        ShowDownloads("A.png", "b.png")
+        Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Form.dstfldrTextBox.Text = Export & "\"
+        Dim said = Answer(Sub() Form.xprslctdMenu.PerformClick())
+        Assert.Equal("Copy complete!: Finished copying selected files to:" & vbCr & Export & "\", said.Last())
+        Assert.Equal({"a.png"}, Exported())
+    End Sub
+
+    <Fact>
+    Public Sub RightClickExportAllCopiesEveryPicture()
+        Directory.CreateDirectory(Export)
+        ShowDownloads("a.png", "b.png")
+        Form.dstfldrTextBox.Text = Export & "\"
+        Answer(Sub() Form.EprtAlMwseMenuItem1.PerformClick())
+        Assert.Equal({"a.png", "b.png"}, Exported())
+        Assert.All(Pictures(), Sub(p) Assert.Equal(BorderStyle.None, p.BorderStyle))
+    End Sub
+
+    <Fact>
+    Public Sub RightClickClearSelectedKeepsTheOthers()
+        ShowDownloads("a.png", "b.png")
+        Dim kept = Pictures()(1)
+        Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Form.ClrAlMwsTextBox.PerformClick()
+        Assert.Equal({kept}, Pictures())
+    End Sub
+
+    <Fact>
+    Public Sub RightClickMenuCopiesSelectsUnselectsAndClears()
+        ShowDownloads("a.png", "b.png")
+        Form.SelctAlMwsMenu.PerformClick()
+        Assert.All(Pictures(), Sub(p) Assert.Equal(BorderStyle.Fixed3D, p.BorderStyle))
+        Assert.EndsWith(": Only one image can be copied to the clipboard at a time!", Answer(Sub() Form.CpyMwsMenu.PerformClick()).Single())
+        Form.unSlctAlMwsMenu.PerformClick()
+        Assert.All(Pictures(), Sub(p) Assert.Equal(BorderStyle.None, p.BorderStyle))
+        Answer(Sub() Form.ClrAlMwsMenu.PerformClick())
+        Assert.Empty(Pictures())
+    End Sub
+End Class
