@@ -12,6 +12,6 @@ mkdir -p "$home/C:/Program Files/Web Page Scraper Pro/Downloads" "$home/C:/Progr
 cd "$home"
 export MONO_URI_DOTNETRELATIVEORABSOLUTE=true
 if [ -z "$DISPLAY" ]; then
-    set -- xvfb-run -a -s "-screen 0 1280x1024x24"
+    set -- xvfb-run -a -s "-screen 0 1920x1080x24"
 fi
 LD_PRELOAD="$program/libwinpaths.so" exec "$@" mono "$program/WebPageScraperPro.exe"
