@@ -9,7 +9,6 @@ Partial Public Class Form1
 
     Friend WithEvents txtTime As System.Windows.Forms.TextBox
 
-
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' txtTime must hold an integer, because CInt throws on any other text.
         Dim timr As Integer = CInt(txtTime.Text) + 1
