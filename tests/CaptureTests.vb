@@ -49,5 +49,6 @@ Public Class CaptureTests
         File.Delete(record)
         Form.SlctAlMenu.PerformClick()
         Assert.All(Answer(Sub() Form.stwllpprMenuItem.PerformClick()), Sub(said) Assert.EndsWith(": Please select only one picture.", said))
+        File.Delete(record)
     End Sub
 End Class
