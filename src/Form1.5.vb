@@ -318,9 +318,11 @@ handler:
                     ' "C:\d\abc.tmp" gives basename "abc.tmp", then "abc." plus "jpg" gives
                     ' "abc.jpg".
                     If Strings.Right(tag1.ToString, 3).ToString = "tmp".ToString Then
-                        Dim intoRev = InStrRev(tag1, "\")
+                        Dim intoRev As Integer
+                        If tag1.Contains("/") Then intoRev = InStrRev(tag1, "/")
+                        If tag1.Contains("\") Then intoRev = InStrRev(tag1, "\")
                         Dim path = Strings.Left(tag1, intoRev)
-                        Dim basename1 = Strings.Right(tag1, Len(tag1) - InStrRev(tag1, "\"))
+                        Dim basename1 = Strings.Right(tag1, Len(tag1) - intoRev)
                         Dim length1 = Len(basename1)
                         length1 -= 3
                         Dim onlyth = Strings.Left(basename1, length1)

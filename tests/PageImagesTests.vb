@@ -64,4 +64,20 @@ Public Class PageImagesTests
         Assert.EndsWith(": You must open Internet Explorer first." & vbCr & "Then click the right arrow to enter link.", said.Single())
         Assert.Empty(Pictures())
     End Sub
+
+    <Fact>
+    Public Sub ExportSelectedCopiesATempPictureAsJpg()
+        WithPage(Sub() Answer(Sub() Form.GrbPagImgsMenuItem.PerformClick()))
+        Dim tempFile = CStr(Form.tmpfleListBox.Items(0))
+        Dim export = Path.Combine(Work, "Export")
+        Directory.CreateDirectory(export)
+        Try
+            Pictures().Single(Function(p) CStr(p.Tag) = tempFile).BorderStyle = BorderStyle.Fixed3D
+            Form.dstfldrTextBox.Text = export & "\"
+            Answer(Sub() Form.xprslctdMenu.PerformClick())
+            Assert.Equal({Path.GetFileNameWithoutExtension(tempFile) & ".jpg"}, Directory.GetFiles(export).Select(Function(f) Path.GetFileName(f)))
+        Finally
+            File.Delete(tempFile)
+        End Try
+    End Sub
 End Class
