@@ -14,6 +14,7 @@ Public MustInherit Class FormTest
     Protected ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "WpspTest" & Guid.NewGuid().ToString("N"))
     Protected ReadOnly Downloads As String = Path.Combine(Work, "C:/Program Files/Web Page Scraper Pro/Downloads")
     Protected ReadOnly Converted As String = Path.Combine(Work, "C:/Program Files/Web Page Scraper Pro/Converted")
+    Protected ReadOnly Export As String = Path.Combine(Work, "Export")
     Protected ReadOnly Form As Form1
     Private ReadOnly startFolder As String = Environment.CurrentDirectory
 
@@ -77,6 +78,11 @@ Public MustInherit Class FormTest
 
     Protected Function Pictures() As List(Of PictureBox)
         Return Form.FlowLayoutPanel1.Controls.OfType(Of PictureBox).ToList()
+    End Function
+
+    ''' <summary>The names of the files in the Export folder, in order.</summary>
+    Protected Function Exported() As String()
+        Return Directory.GetFiles(Export).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
     End Function
 
     Protected Shared Function Png(ByVal colour As Color) As Byte()

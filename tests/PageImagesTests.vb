@@ -69,13 +69,12 @@ Public Class PageImagesTests
     Public Sub ExportSelectedCopiesATempPictureAsJpg()
         WithPage(Sub() Answer(Sub() Form.GrbPagImgsMenuItem.PerformClick()))
         Dim tempFile = CStr(Form.tmpfleListBox.Items(0))
-        Dim export = Path.Combine(Work, "Export")
-        Directory.CreateDirectory(export)
+        Directory.CreateDirectory(Export)
         Try
             Pictures().Single(Function(p) CStr(p.Tag) = tempFile).BorderStyle = BorderStyle.Fixed3D
-            Form.dstfldrTextBox.Text = export & "\"
+            Form.dstfldrTextBox.Text = Export & "\"
             Answer(Sub() Form.xprslctdMenu.PerformClick())
-            Assert.Equal({Path.GetFileNameWithoutExtension(tempFile) & ".jpg"}, Directory.GetFiles(export).Select(Function(f) Path.GetFileName(f)))
+            Assert.Equal({Path.GetFileNameWithoutExtension(tempFile) & ".jpg"}, Exported())
         Finally
             File.Delete(tempFile)
         End Try

@@ -1,12 +1,6 @@
 Public Class PictureJobsTests
     Inherits FormTest
 
-    Private ReadOnly Export As String = Path.Combine(Work, "Export")
-
-    Private Function Exported() As String()
-        Return Directory.GetFiles(Export).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
-    End Function
-
     <Fact>
     Public Sub ClearAllLeavesTheFiles()
         ShowDownloads("a.png", "b.png")
