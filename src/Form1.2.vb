@@ -44,13 +44,13 @@ Partial Public Class Form1
             Dim Strng As String = Microsoft.VisualBasic.Left(imat.Text, npstn)
             Dim lngpstn As Integer
             lngpstn = InStrRev(Strng, "/")
-            lngpstn = lngpstn - 1
+            lngpstn = Len(Strng) - lngpstn
             Dim Crp As String = Microsoft.VisualBasic.Right(Strng, lngpstn)
             siteTextBox.Text = Crp.ToString
         End If
         ''/////////////// 
         For Each itm As String In tmpaglnksListBox.Items
-            Dim ppstn As Integer = InStr(12, itm, "/")
+            Dim ppstn As Integer = InStr(9, itm, "/")
             ppstn = ppstn - 1
             Dim fldr As String = Microsoft.VisualBasic.Left(itm, ppstn)
             Dim sitId As String = siteTextBox.Text.ToString
@@ -58,9 +58,10 @@ Partial Public Class Form1
             If System.IO.Directory.Exists(FLDRPth & sitId) = False Then
                 System.IO.Directory.CreateDirectory(FLDRPth & sitId)
             End If
-            ' The name is the link's last 8 characters plus ".jpg", with the running count in
-            ' front, so links with the same ending still get distinct files.
-            Dim FileNm As String = Microsoft.VisualBasic.Right(itm, 8) & ".jpg"
+            ' The name is the link's last 8 characters, with those that a file name can't hold
+            ' made "_", plus ".jpg", with the running count in front, so links with the same
+            ' ending still get distinct files.
+            Dim FileNm As String = String.Join("_", Microsoft.VisualBasic.Right(itm, 8).Split(Path.GetInvalidFileNameChars())) & ".jpg"
             Dim Fstn As Integer = Len(itm.ToString)
             Dim Spstn As Integer = InStrRev(itm, "/")
             Dim Lstn As Integer = Fstn - Spstn
@@ -87,7 +88,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub tmpCopytoolButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmpfleListBox.SelectedIndexChanged
-        System.Windows.Forms.Clipboard.SetText(tmpfleListBox.SelectedItem.ToString)
+        If tmpfleListBox.SelectedItem IsNot Nothing Then System.Windows.Forms.Clipboard.SetText(tmpfleListBox.SelectedItem.ToString)
     End Sub
 
     Private Sub remove_click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -126,7 +127,7 @@ Partial Public Class Form1
                     MsgBox("Please select only one picture for printing at a time.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
-                If imeg.BorderStyle = Windows.Forms.BorderStyle.Fixed3D Then
+                If FlowLayoutPanel1.Controls.OfType(Of PictureBox)().Count(Function(p) p.BorderStyle = BorderStyle.Fixed3D) = 1 Then
                     Clipboard.Clear()
                     Dim PrintDoc As New System.Drawing.Printing.PrintDocument
                     AddHandler PrintDoc.PrintPage, AddressOf Me.AddPrint
@@ -149,6 +150,7 @@ Partial Public Class Form1
                 ' on-screen size, drawn at the top-left corner.
                 imgThmb = pic.Image.GetThumbnailImage(pic.Width, pic.Height, Nothing, P)
                 ev.Graphics.DrawImage(imgThmb, 0, 0)
+                imgThmb.Dispose()
                 '/////////////////////////////////////////////////
 
 
@@ -222,11 +224,11 @@ Partial Public Class Form1
                     ' A .tmp name loses ".tmp" and takes the chosen format as its extension.
                     flname = Microsoft.VisualBasic.Left(flname, Microsoft.VisualBasic.Len(flname) - 4) & "." & CnvrtComboBox.Text.ToString.ToLower
                 End If ' creates a filename for the target file, and adds the chosen extension.
-                ' Other names drop their last 3 characters, the old extension, and get the chosen
-                ' one instead. "pic.jpg" with PNG keeps 4 characters ("pic.") and becomes
+                ' Other names drop the old extension after the last dot and get the chosen one
+                ' instead. "pic.jpeg" with PNG keeps 4 characters ("pic.") and becomes
                 ' "pic.png".
                 Dim pstn2 As Integer = Microsoft.VisualBasic.Len(flname)
-                pstn2 = pstn2 - 3
+                pstn2 = pstn2 - Len(Path.GetExtension(flname)) + 1
                 Dim trgt As String = FldRPth & Microsoft.VisualBasic.Left(flname, pstn2) & CnvrtComboBox.Text.ToString.ToLower 'formats the target file path. 
                 If Microsoft.VisualBasic.Right(flname, 4).ToString = ".tmp".ToString Then
                     trgt = FldRPth & flname
@@ -256,6 +258,7 @@ Partial Public Class Form1
                 If CnvrtComboBox.SelectedIndex = 3 Then
                     sPctrBtMp.Save(trgt, Imaging.ImageFormat.Png)
                 End If
+                sPctrBtMp.Dispose()
             End If
 
         Next

@@ -42,10 +42,10 @@ Partial Public Class Form1
                         ' with "PNG" becomes "ab12.png".
                         hhfilepath = Strings.Left(hhfilepath, Len(hhfilepath) - 4) + "." + CnvrtAlComboBox.Text.ToString.ToLower
                     End If
-                    ' The last three characters are replaced by the chosen format, so "cat.jpg"
-                    ' with "GIF" gives "cat.gif" in the Converted folder.
+                    ' The old extension is replaced by the chosen format, so "cat.jpeg" with
+                    ' "GIF" gives "cat.gif" in the Converted folder.
                     Dim hhledpthNOxt As Int32 = Len(hhfilepath)
-                    hhledpthNOxt = hhledpthNOxt - 3
+                    hhledpthNOxt = hhledpthNOxt - Len(Path.GetExtension(hhfilepath)) + 1
                     Dim hhflpthNoXtPLUSnewvty As String = wnvdir + Strings.Left(hhfilepath, hhledpthNOxt) + CnvrtAlComboBox.Text.ToString.ToLower
 
                     If Strings.Right(hhfilepath, 4).ToString = ".tmp".ToString Then
@@ -74,6 +74,7 @@ Partial Public Class Form1
                         If CnvrtAlComboBox.SelectedIndex = 3 Then
                             bmp.Save(hhflpthNoXtPLUSnewvty, System.Drawing.Imaging.ImageFormat.Png)
                         End If
+                        bmp.Dispose()
 
                     End If
 

@@ -32,7 +32,7 @@ Partial Public Class Form1
                 End If
 
                 'If the count is only one then allow printing
-                If pctrbx.BorderStyle = BorderStyle.Fixed3D Then
+                If FlowLayoutPanel1.Controls.OfType(Of PictureBox)().Count(Function(p) p.BorderStyle = BorderStyle.Fixed3D) = 1 Then
 
 
                     Clipboard.Clear()
@@ -85,6 +85,7 @@ Partial Public Class Form1
         hDoc.LoadHtml(sHTML)
 
         Dim DwnLoads As String = "C:\Program Files\Web Page Scraper Pro\Downloads\"
+        If wnvrsn.Text.ToString = "64" Then DwnLoads = "C:\Program Files (x86)\Web Page Scraper Pro\Downloads\"
 
         ' When the page has no img with a src, SelectNodes returns Nothing, and the For Each then
         ' raises an error that ends in ErrMsgXx.
@@ -221,9 +222,9 @@ Partial Public Class Form1
                     ' then overwrites it. The file stays on disk after the picture is shown, and
                     ' its path is kept in tmpfleListBox.
                     Dim AfileTtle As String = Path.GetTempFileName
-                    ' Only this client sends the current Windows user's credentials. The other
-                    ' WebClient calls in this method send none.
-                    Clientinside.Credentials = System.Net.CredentialCache.DefaultNetworkCredentials
+                    ' Like the other WebClient calls in this method, this client sends no
+                    ' credentials to the picture's host.
+                    Clientinside.UseDefaultCredentials = False
                     Clientinside.DownloadFile(images, AfileTtle.ToString)
                     Dim docinside As HtmlAgilityPack.HtmlDocument = New HtmlAgilityPack.HtmlDocument
                     docinside.Load(AfileTtle)
@@ -399,9 +400,9 @@ clsc:   ' Clear images from the present view
                     pic.Enabled = True
                     'Add neccessary tags
                     pic.Tag = filePath.ToString
-                    Dim fstr = New FileStream(filePath, FileMode.Open, FileAccess.Read)
-                    pic.Image = System.Drawing.Image.FromStream(fstr)
-                    fstr.Close()
+                    Using fstr = New FileStream(filePath, FileMode.Open, FileAccess.Read)
+                        pic.Image = System.Drawing.Image.FromStream(fstr)
+                    End Using
                     'Add tooltip capability
                     If paidBox.CheckState = CheckState.Checked Then
                         FlowoneToolTip.SetToolTip(pic, pic.Tag.ToString)
@@ -495,9 +496,9 @@ clsc:   ' Clear images from the present view
                         Dim pic As New PictureBox
                         pic.SizeMode = PictureBoxSizeMode.AutoSize
                         pic.Tag = FIlleINfo.FullName.ToString
-                        Dim fstr = New FileStream(FIlleINfo.FullName.ToString, FileMode.Open, FileAccess.Read)
-                        pic.Image = System.Drawing.Image.FromStream(fstr)
-                        fstr.Close()
+                        Using fstr = New FileStream(FIlleINfo.FullName.ToString, FileMode.Open, FileAccess.Read)
+                            pic.Image = System.Drawing.Image.FromStream(fstr)
+                        End Using
                         If paidBox.CheckState = CheckState.Checked Then
                             FlowoneToolTip.SetToolTip(pic, pic.Tag.ToString)
                         End If
@@ -586,9 +587,9 @@ clsc:   ' Clear images from the present view
                     pic.Tag = filePath.ToString
                     'Set pic sizemode to accomodate multiple sizes
                     pic.SizeMode = PictureBoxSizeMode.AutoSize
-                    Dim fstr = New FileStream(filePath, FileMode.Open, FileAccess.Read)
-                    pic.Image = System.Drawing.Image.FromStream(fstr)
-                    fstr.Close()
+                    Using fstr = New FileStream(filePath, FileMode.Open, FileAccess.Read)
+                        pic.Image = System.Drawing.Image.FromStream(fstr)
+                    End Using
                     'Add tooltip capability
                     If paidBox.CheckState = CheckState.Checked Then
                         FlowoneToolTip.SetToolTip(pic, pic.Tag.ToString)

@@ -231,9 +231,9 @@ handler:
                     Dim imgobj As New PictureBox
                     imgobj.Tag = sFiles.FullName.ToString
                     imgobj.SizeMode = PictureBoxSizeMode.AutoSize
-                    Dim fs As New System.IO.FileStream(sFiles.FullName.ToString, IO.FileMode.Open, IO.FileAccess.Read)
-                    imgobj.Image = Image.FromStream(fs)
-                    fs.Close()
+                    Using fs As New System.IO.FileStream(sFiles.FullName.ToString, IO.FileMode.Open, IO.FileAccess.Read)
+                        imgobj.Image = Image.FromStream(fs)
+                    End Using
 
                     If paidBox.CheckState = CheckState.Checked Then
                         FlowoneToolTip.SetToolTip(imgobj, imgobj.Tag.ToString)
@@ -290,8 +290,7 @@ handler:
         On Error GoTo handler
 
         MsgBox("Please choose destination folder")
-        ' If the dialog is cancelled, dstfldrTextBox keeps its previous value and copying still
-        ' goes there.
+        ' If the dialog is cancelled, nothing is copied.
         If Me.FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             dstfldrTextBox.Text = Me.FolderBrowserDialog1.SelectedPath.ToString
 
@@ -300,6 +299,8 @@ handler:
             If Not Strings.Right(dstfldrTextBox.Text, 1) = "\" Then
                 dstfldrTextBox.Text = dstfldrTextBox.Text & "\"
             End If
+        Else
+            Exit Sub
         End If
 
         MsgBox("Folder " & dstfldrTextBox.Text & " selected." & vbCr & "Please standby while files are copied")
@@ -416,7 +417,7 @@ handler:
                     Exit Sub
                 End If
             End If
-            If cntrl.BorderStyle = BorderStyle.Fixed3D Then
+            If cntrl.BorderStyle = BorderStyle.Fixed3D AndAlso FlowLayoutPanel1.Controls.OfType(Of PictureBox)().Count(Function(p) p.BorderStyle = BorderStyle.Fixed3D) = 1 Then
                 SetWallpaper(cntrl.Image)
             End If
 

@@ -168,6 +168,8 @@ Partial Public Class Form1
     End Function
 
     Public Sub stprrmissions()
+        ' A user without rights to make the folder or change its rights still gets the window.
+        On Error Resume Next
         Dim folder As String = "C:\Program Files\Web Page Scraper Pro\Downloads"
         If wnvrsn.Text.ToString = "64".ToString Then
             folder = "C:\Program Files (x86)\Web Page Scraper Pro\Downloads"
@@ -197,7 +199,7 @@ Partial Public Class Form1
         End If
         For Each Entry As String In Me.lnksListBox.Items
             If Strings.Left(Strings.Right(Entry, 4).ToString, 1).ToString = ".".ToString Then
-                Dim srchbackslsh As Integer = InStr(12, Entry, "/")
+                Dim srchbackslsh As Integer = InStr(9, Entry, "/")
                 srchbackslsh = srchbackslsh - 1
 
                 Dim Pagestrng As String = Strings.Left(Entry, srchbackslsh)
@@ -219,14 +221,14 @@ Partial Public Class Form1
 
                 Dim fleNme As String
 
-                fleNme = Strings.Right(Entry.ToString, strtname)
+                fleNme = Strings.Right(Entry.ToString, nmlngth)
 
 
-                If System.IO.File.Exists(dir.ToString + folderName + "\" + mM.ToString + "." + ext.ToString) Then
+                If System.IO.File.Exists(dir.ToString + folderName + "\" + fleNme) Then
 
-                ElseIf System.IO.File.Exists(dir.ToString + folderName + "\" + mM.ToString + "." + ext.ToString) Then
+                ElseIf System.IO.File.Exists(dir.ToString + folderName + "\" + fleNme) Then
                 Else
-                    My.Computer.Network.DownloadFile(Entry.ToString, dir + folderName + "\" + mM.ToString + "." + ext.ToString)
+                    My.Computer.Network.DownloadFile(Entry.ToString, dir + folderName + "\" + fleNme)
 
                 End If
 
@@ -255,12 +257,12 @@ Partial Public Class Form1
 
     End Sub
     Private Sub lnksListBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lnksListBox.SelectedIndexChanged
-        Clipboard.SetText(lnksListBox.SelectedItem.ToString)
+        If lnksListBox.SelectedItem IsNot Nothing Then Clipboard.SetText(lnksListBox.SelectedItem.ToString)
 
     End Sub
 
     Private Sub tmpaglnksListBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmpaglnksListBox.SelectedIndexChanged
-        Clipboard.SetText(tmpaglnksListBox.SelectedItem.ToString)
+        If tmpaglnksListBox.SelectedItem IsNot Nothing Then Clipboard.SetText(tmpaglnksListBox.SelectedItem.ToString)
 
     End Sub
 

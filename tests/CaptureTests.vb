@@ -20,7 +20,7 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub PrintSendsTheSelectedPictureToTheDefaultPrinter()
+    Public Sub PrintSendsTheSelectedPictureToTheDefaultPrinterAndRefusesTwo()
         Dim printed = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Directory.CreateDirectory(printed)
         Dim before = Directory.GetFiles(printed)
@@ -36,7 +36,18 @@ Public Class CaptureTests
         Pump(1)
         Assert.Contains("/Image", File.ReadAllText(page))
         File.Delete(page)
+        Form.SlctAlMenu.PerformClick()
+        Dim jobs = LastPrintJob()
+        Assert.EndsWith(": Please select only one picture for printing at a time.", Answer(Sub() Form.PrntSlctdImgMenu.PerformClick()).Single())
+        Assert.Equal(jobs, LastPrintJob())
     End Sub
+
+    ''' <summary>The number of the last print job that CUPS knows, done or not.</summary>
+    Private Shared Function LastPrintJob() As Integer
+        Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return lpstat.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(line) CInt(line.Split(" "c)(0).Split("-"c).Last())).DefaultIfEmpty().Max()
+        End Using
+    End Function
 
     <Fact>
     Public Sub SetAsWallpaperRecordsTheSelectedFile()

@@ -39,8 +39,8 @@ Public MustInherit Class FormTest
 
     ''' <summary>
     ''' Runs act; each window it opens is answered: a message or popup with reply, a file dialog
-    ''' by opening fileName (Cancel without one), a folder dialog with Cancel. Returns what each
-    ''' said, as "title: text".
+    ''' by opening fileName (Cancel without one), a folder dialog with OK on the folder set in it
+    ''' when fileName is given, else with Cancel. Returns what each said, as "title: text".
     ''' </summary>
     Protected Function Answer(ByVal act As Action, Optional ByVal reply As DialogResult = DialogResult.OK, Optional ByVal fileName As String = Nothing) As List(Of String)
         Dim said As New List(Of String)
@@ -55,8 +55,10 @@ Public MustInherit Class FormTest
                         If open IsNot Nothing AndAlso fileName IsNot Nothing Then
                             window.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
                             open.PerformClick()
+                        ElseIf window.GetType().Name = "DialogForm" AndAlso fileName IsNot Nothing Then
+                            window.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                         ElseIf window.GetType().Name = "DialogForm" Then
-                            window.Close()
+                            window.Controls.OfType(Of Button).First(Function(b) b.Text = If(fileName Is Nothing, "Cancel", "OK")).PerformClick()
                         Else
                             window.DialogResult = reply
                         End If
@@ -78,6 +80,13 @@ Public MustInherit Class FormTest
 
     Protected Function Pictures() As List(Of PictureBox)
         Return Form.FlowLayoutPanel1.Controls.OfType(Of PictureBox).ToList()
+    End Function
+
+    ''' <summary>Runs act, choosing the Export folder in the folder dialog that it opens.</summary>
+    Protected Function ExportWith(ByVal act As Action) As List(Of String)
+        Directory.CreateDirectory(Export)
+        Form.FolderBrowserDialog1.SelectedPath = Export
+        Return Answer(act, fileName:=Export)
     End Function
 
     ''' <summary>The names of the files in the Export folder, in order.</summary>

@@ -69,11 +69,9 @@ Public Class PageImagesTests
     Public Sub ExportSelectedCopiesATempPictureAsJpg()
         WithPage(Sub() Answer(Sub() Form.GrbPagImgsMenuItem.PerformClick()))
         Dim tempFile = CStr(Form.tmpfleListBox.Items(0))
-        Directory.CreateDirectory(Export)
         Try
             Pictures().Single(Function(p) CStr(p.Tag) = tempFile).BorderStyle = BorderStyle.Fixed3D
-            Form.dstfldrTextBox.Text = Export & "\"
-            Answer(Sub() Form.xprslctdMenu.PerformClick())
+            ExportWith(Sub() Form.xprslctdMenu.PerformClick())
             Assert.Equal({Path.GetFileNameWithoutExtension(tempFile) & ".jpg"}, Exported())
         Finally
             File.Delete(tempFile)

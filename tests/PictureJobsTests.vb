@@ -1,6 +1,13 @@
 Public Class PictureJobsTests
     Inherits FormTest
 
+    ''' <summary>Shows a picture named "c.jpeg" from Downloads with View > Downloaded Images.</summary>
+    Private Sub ShowJpeg()
+        Dim jpeg = Path.Combine(Downloads, "c.jpeg")
+        File.WriteAllBytes(jpeg, Png(Color.Red))
+        Answer(Sub() Form.DwnldImgsMenu.PerformClick(), fileName:=jpeg)
+    End Sub
+
     <Fact>
     Public Sub ClearAllLeavesTheFiles()
         ShowDownloads("a.png", "b.png")
@@ -22,10 +29,12 @@ Public Class PictureJobsTests
     <Fact>
     Public Sub ConvertSelectedSavesInConvertedAndRefusesAnExistingTarget()
         ShowDownloads("a.png", "b.png")
+        ShowJpeg()
         Pictures()(0).BorderStyle = BorderStyle.Fixed3D
+        Pictures()(2).BorderStyle = BorderStyle.Fixed3D
         Dim said = Answer(Sub() Form.CnvrtComboBox.SelectedIndex = 1)
         Assert.Equal({"Operation Completed: Conversion complete!"}, said)
-        Assert.Equal({"a.gif"}, Directory.GetFiles(Converted).Select(Function(f) Path.GetFileName(f)))
+        Assert.Equal({"a.gif", "c.gif"}, Directory.GetFiles(Converted).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
         Using saved = Image.FromFile(Path.Combine(Converted, "a.gif"))
             Assert.Equal(Imaging.ImageFormat.Gif, saved.RawFormat)
         End Using
@@ -38,9 +47,10 @@ Public Class PictureJobsTests
     <Fact>
     Public Sub ConvertAllTakesSelectedPicturesToo()
         ShowDownloads("a.png", "b.png")
+        ShowJpeg()
         Pictures()(0).BorderStyle = BorderStyle.Fixed3D
         Answer(Sub() Form.CnvrtAlComboBox.SelectedIndex = 0)
-        Assert.Equal({"a.bmp", "b.bmp"}, Directory.GetFiles(Converted).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Assert.Equal({"a.bmp", "b.bmp", "c.bmp"}, Directory.GetFiles(Converted).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
     End Sub
 
     <Fact>
@@ -61,22 +71,21 @@ Public Class PictureJobsTests
     End Sub
 
     <Fact>
-    Public Sub ExportSelectedCopiesIntoTheChosenFolder()
-        Directory.CreateDirectory(Export)
+    Public Sub ExportSelectedCopiesIntoTheChosenFolderAndNothingWhenCancelled()
         ShowDownloads("A.png", "b.png")
         Pictures()(0).BorderStyle = BorderStyle.Fixed3D
-        Form.dstfldrTextBox.Text = Export & "\"
-        Dim said = Answer(Sub() Form.xprslctdMenu.PerformClick())
+        Dim said = ExportWith(Sub() Form.xprslctdMenu.PerformClick())
         Assert.Equal("Copy complete!: Finished copying selected files to:" & vbCr & Export & "\", said.Last())
         Assert.Equal({"a.png"}, Exported())
+        File.Delete(Path.Combine(Export, "a.png"))
+        Answer(Sub() Form.xprslctdMenu.PerformClick())
+        Assert.Empty(Exported())
     End Sub
 
     <Fact>
     Public Sub RightClickExportAllCopiesEveryPicture()
-        Directory.CreateDirectory(Export)
         ShowDownloads("a.png", "b.png")
-        Form.dstfldrTextBox.Text = Export & "\"
-        Answer(Sub() Form.EprtAlMwseMenuItem1.PerformClick())
+        ExportWith(Sub() Form.EprtAlMwseMenuItem1.PerformClick())
         Assert.Equal({"a.png", "b.png"}, Exported())
         Assert.All(Pictures(), Sub(p) Assert.Equal(BorderStyle.None, p.BorderStyle))
     End Sub
