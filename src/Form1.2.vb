@@ -166,6 +166,7 @@ Partial Public Class Form1
             For Each imy In Me.FlowLayoutPanel1.Controls
                 If TypeOf imy Is PictureBox Then
                     Me.FlowLayoutPanel1.Controls.Remove(imy)
+                    imy.Dispose()
                     FlowLayoutPanel1.Refresh()
                     If FlowLayoutPanel1.Controls.Count > 0 Then
                         Continue Do

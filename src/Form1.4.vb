@@ -330,6 +330,7 @@ clr:    ' Clear images from the present view
                 ' walk, so each removal restarts the loop at clr. With n pictures the panel is
                 ' scanned and repainted n times.
                 FlowLayoutPanel1.Controls.Remove(pctrbx)
+                pctrbx.Dispose()
                 FlowLayoutPanel1.Refresh()
                 If FlowLayoutPanel1.Controls.Count > 0 Then GoTo clr
 
@@ -354,6 +355,7 @@ clsc:   ' Clear images from the present view
                     ' It ends only after a pass finds no selected picture, and unselected pictures
                     ' stay.
                     FlowLayoutPanel1.Controls.Remove(pctrbx)
+                    pctrbx.Dispose()
                     FlowLayoutPanel1.Refresh()
                     If FlowLayoutPanel1.Controls.Count > 0 Then GoTo clsc
                 End If

@@ -462,6 +462,7 @@ ClrAlStart:
             If TypeOf (cntrl) Is PictureBox AndAlso cntrl.BorderStyle = BorderStyle.Fixed3D Then
                 Threading.Thread.Sleep(1)
                 FlowLayoutPanel1.Controls.Remove(cntrl)
+                cntrl.Dispose()
                 Threading.Thread.Sleep(1)
                 FlowLayoutPanel1.Refresh()
                 If FlowLayoutPanel1.Controls.Count > 0 Then
