@@ -55,8 +55,6 @@ Public MustInherit Class FormTest
                         If open IsNot Nothing AndAlso fileName IsNot Nothing Then
                             window.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
                             open.PerformClick()
-                        ElseIf window.GetType().Name = "DialogForm" AndAlso fileName IsNot Nothing Then
-                            window.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                         ElseIf window.GetType().Name = "DialogForm" Then
                             window.Controls.OfType(Of Button).First(Function(b) b.Text = If(fileName Is Nothing, "Cancel", "OK")).PerformClick()
                         Else
