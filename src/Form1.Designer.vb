@@ -635,4 +635,66 @@ Partial Class Form1
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents imat As System.Windows.Forms.TextBox
+    Friend WithEvents lnksListBox As System.Windows.Forms.ListBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents StartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents wnvrsn As System.Windows.Forms.TextBox
+    Friend WithEvents tmpaglnksListBox As System.Windows.Forms.ListBox
+    Friend WithEvents ClpbrdCpyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents xitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents siteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents paidBox As System.Windows.Forms.CheckBox
+    Friend WithEvents FlowoneToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents tmpfleListBox As System.Windows.Forms.ListBox
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ExprtSlctdMwsMenu1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EprtAlMwseMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelctAlMwsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents unSlctAlMwsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrwrdButton As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CnvrtComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ClrAlMwsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClrAlMwsTextBox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CnvrtAlComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DltSlctdMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DltAlMenuitem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SlctMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SlctAlMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UnSlctlMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CnvrtedImgsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VwAlCnvrtdMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VwCnvrtdByTypMenu As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents DwnldImgsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VwAlDwnldsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VwDwnldsBytypMenu As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents PrntMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrntSlctdImgMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GrbPagImgsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClrAlMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClrSlctdMenuI As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents xprtAlmenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents xprslctdMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents dstfldrTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents stwllpprMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents clrtxtButton As System.Windows.Forms.Button
+    Friend WithEvents CpyMwsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BuyNowMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UnlckMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HlpMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class
