@@ -30,18 +30,18 @@ Partial Public Class Form1
         Dim pstn As Integer = 0
         Dim npstn As Integer
         Dim IWthCmn As Boolean
-        IWthCmn = imat.Text.Contains("www.")
+        IWthCmn = addressTextBox.Text.Contains("www.")
         If IWthCmn.ToString Then
-            pstn = InStr(15, imat.Text.ToString, ".")
+            pstn = InStr(15, addressTextBox.Text.ToString, ".")
             pstn = pstn - 1
-            Dim NwStrg As String = Microsoft.VisualBasic.Left(imat.Text, pstn)
+            Dim NwStrg As String = Microsoft.VisualBasic.Left(addressTextBox.Text, pstn)
             Dim pstn1 As Integer = Len(NwStrg) - InStr(NwStrg, ".")
             Dim NCrp As String = Microsoft.VisualBasic.Right(NwStrg, pstn1)
             siteTextBox.Text = NCrp.ToString
         Else
-            npstn = InStrRev(imat.Text.ToString, ".")
+            npstn = InStrRev(addressTextBox.Text.ToString, ".")
             npstn = npstn - 1
-            Dim Strng As String = Microsoft.VisualBasic.Left(imat.Text, npstn)
+            Dim Strng As String = Microsoft.VisualBasic.Left(addressTextBox.Text, npstn)
             Dim lngpstn As Integer
             lngpstn = InStrRev(Strng, "/")
             lngpstn = Len(Strng) - lngpstn
@@ -87,16 +87,16 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub tmpCopytoolButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmpfleListBox.SelectedIndexChanged
+    Private Sub tmpfleListBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmpfleListBox.SelectedIndexChanged
         If tmpfleListBox.SelectedItem IsNot Nothing Then System.Windows.Forms.Clipboard.SetText(tmpfleListBox.SelectedItem.ToString)
     End Sub
 
-    Private Sub remove_click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If imat.Text = "" Then
+    Private Sub GrbLnks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If addressTextBox.Text = "" Then
             MsgBox("You must open Internet Explorer first." & Chr(13) & "Then click the right arrow to enter link.", vbOKOnly)
             Exit Sub
         End If
-        Dim htmlNvgte As String = imat.Text.ToString
+        Dim htmlNvgte As String = addressTextBox.Text.ToString
         Dim Doc As New HtmlDocument
         Dim str As String = New WebClient().DownloadString(htmlNvgte)
         Doc.LoadHtml(str)
@@ -116,7 +116,7 @@ Partial Public Class Form1
         Next
     End Sub
 
-    Private Sub PrOBtOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrntBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim chcks As Integer = 0
         For Each imeg In FlowLayoutPanel1.Controls
             ' A picture counts as selected when its border is Fixed3D, and counting stops at the
@@ -159,7 +159,7 @@ Partial Public Class Form1
 
 
     End Sub
-    Private Sub DcTotlBtton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClrAlBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Removing a control while the For Each walks the same collection breaks the enumeration,
         ' so each removal restarts a fresh pass until no controls remain.
         Do

@@ -66,7 +66,7 @@ Partial Public Class Form1
         tmpfleListBox.Items.Clear()
 
         'If not a valid Web address then...
-        If imat.Text = "" Then
+        If addressTextBox.Text = "" Then
             MsgBox("You must open Internet Explorer first." & vbCr & _
             "Then click the right arrow to enter link.", MsgBoxStyle.OkOnly)
             Exit Sub
@@ -79,7 +79,7 @@ Partial Public Class Form1
         ' then.
         shell.Popup("Download time will vary by image count. Stand by please.", 4, "Downloading...")
 
-        Dim sURL As String = imat.Text.ToString
+        Dim sURL As String = addressTextBox.Text.ToString
         Dim hDoc As New HtmlAgilityPack.HtmlDocument
         Dim sHTML As String = New System.Net.WebClient().DownloadString(sURL)
         hDoc.LoadHtml(sHTML)

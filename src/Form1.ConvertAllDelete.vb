@@ -113,11 +113,11 @@ Partial Public Class Form1
         Dim p As Integer = Me.Width / 2
 
         Dim collection As New SHDocVw.ShellWindows
-        ' Every open shell window whose address starts with "http" overwrites imat, so with
-        ' several the last one enumerated wins. If there are none, imat is unchanged.
+        ' Every open shell window whose address starts with "http" overwrites addressTextBox, so with
+        ' several the last one enumerated wins. If there are none, addressTextBox is unchanged.
         For Each browsr In collection
             If Microsoft.VisualBasic.Left(browsr.LocationURL, 4) = "http".ToString Then
-                imat.Text = browsr.LocationURL
+                addressTextBox.Text = browsr.LocationURL
             End If
         Next
     End Sub

@@ -8,7 +8,7 @@ Partial Class Form1
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
-        Me.imat = New System.Windows.Forms.TextBox()
+        Me.addressTextBox = New System.Windows.Forms.TextBox()
         Me.lnksListBox = New System.Windows.Forms.ListBox()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.StartToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -51,7 +51,7 @@ Partial Class Form1
         Me.ExprtSlctdMwsMenu1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.EprtAlMwseMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ClrAlMwsMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ClrAlMwsTextBox = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ClrSlctdMwsMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.SelctAlMwsMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.unSlctAlMwsMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.paidBox = New System.Windows.Forms.CheckBox()
@@ -76,12 +76,12 @@ Partial Class Form1
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'imat
+        'addressTextBox
         '
-        Me.imat.Location = New System.Drawing.Point(447, 4)
-        Me.imat.Name = "imat"
-        Me.imat.Size = New System.Drawing.Size(464, StandardHeight)
-        Me.imat.TabIndex = 26
+        Me.addressTextBox.Location = New System.Drawing.Point(447, 4)
+        Me.addressTextBox.Name = "addressTextBox"
+        Me.addressTextBox.Size = New System.Drawing.Size(464, StandardHeight)
+        Me.addressTextBox.TabIndex = 26
         '
         'lnksListBox
         '
@@ -406,7 +406,7 @@ Partial Class Form1
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.BackColor = System.Drawing.Color.SpringGreen
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CpyMwsMenu, Me.ExprtSlctdMwsMenu1, Me.EprtAlMwseMenuItem1, Me.ClrAlMwsMenu, Me.ClrAlMwsTextBox, Me.SelctAlMwsMenu, Me.unSlctAlMwsMenu})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CpyMwsMenu, Me.ExprtSlctdMwsMenu1, Me.EprtAlMwseMenuItem1, Me.ClrAlMwsMenu, Me.ClrSlctdMwsMenu, Me.SelctAlMwsMenu, Me.unSlctAlMwsMenu})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(155, 158)
         '
@@ -443,13 +443,13 @@ Partial Class Form1
         Me.ClrAlMwsMenu.Size = New System.Drawing.Size(154, 22)
         Me.ClrAlMwsMenu.Text = "Clear All"
         '
-        'ClrAlMwsTextBox
+        'ClrSlctdMwsMenu
         '
-        Me.ClrAlMwsTextBox.BackColor = System.Drawing.Color.Wheat
-        Me.ClrAlMwsTextBox.ForeColor = System.Drawing.Color.Maroon
-        Me.ClrAlMwsTextBox.Name = "ClrAlMwsTextBox"
-        Me.ClrAlMwsTextBox.Size = New System.Drawing.Size(154, 22)
-        Me.ClrAlMwsTextBox.Text = "Clear Selected"
+        Me.ClrSlctdMwsMenu.BackColor = System.Drawing.Color.Wheat
+        Me.ClrSlctdMwsMenu.ForeColor = System.Drawing.Color.Maroon
+        Me.ClrSlctdMwsMenu.Name = "ClrSlctdMwsMenu"
+        Me.ClrSlctdMwsMenu.Size = New System.Drawing.Size(154, 22)
+        Me.ClrSlctdMwsMenu.Text = "Clear Selected"
         '
         'SelctAlMwsMenu
         '
@@ -617,7 +617,7 @@ Partial Class Form1
         Me.Controls.Add(Me.paidBox)
         Me.Controls.Add(Me.siteTextBox)
         Me.Controls.Add(Me.wnvrsn)
-        Me.Controls.Add(Me.imat)
+        Me.Controls.Add(Me.addressTextBox)
         Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.FlowLayoutPanel1)
         Me.Controls.Add(Me.dstfldrTextBox)
@@ -636,7 +636,7 @@ Partial Class Form1
 
     End Sub
 
-    Friend WithEvents imat As System.Windows.Forms.TextBox
+    Friend WithEvents addressTextBox As System.Windows.Forms.TextBox
     Friend WithEvents lnksListBox As System.Windows.Forms.ListBox
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents StartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -660,7 +660,7 @@ Partial Class Form1
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CnvrtComboBox As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents ClrAlMwsMenu As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ClrAlMwsTextBox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClrSlctdMwsMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CnvrtAlComboBox As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DltSlctdMenuItem As System.Windows.Forms.ToolStripMenuItem

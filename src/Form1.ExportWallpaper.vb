@@ -25,7 +25,7 @@ Partial Public Class Form1
 #Enable Warning BC42016
 
 
-    Private Sub FileCpMen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VwAlDwnldsMenuItem.Click
+    Private Sub VwAlDwnldsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VwAlDwnldsMenuItem.Click
         Dim x As String
         On Error GoTo handler
 
@@ -191,7 +191,7 @@ handler:
     ''' Only files whose last three characters match the trimmed, lower-cased combo text are shown.
     ''' An extension of four letters can never match.
     ''' </summary>
-    Private Sub FileCnvtMenu_Click(ByVal sender1 As System.Object, ByVal e1 As System.EventArgs) Handles VwDwnldsBytypMenu.SelectedIndexChanged
+    Private Sub VwDwnldsBytypMenu_SelectedIndexChanged(ByVal sender1 As System.Object, ByVal e1 As System.EventArgs) Handles VwDwnldsBytypMenu.SelectedIndexChanged
 
         Dim p As String = "C:\Program Files\Web Page Scraper Pro\Downloads\"
 
@@ -279,14 +279,14 @@ handler:
     ''' PerformClick runs each handler to completion, so the order is select all, copy the
     ''' selection, then clear it. The Sleep blocks the UI thread for 2000 ms.
     ''' </summary>
-    Private Sub SlctbyType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xprtAlmenu.Click
+    Private Sub xprtAlmenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xprtAlmenu.Click
         SlctAlMenu.PerformClick()
         Threading.Thread.Sleep(2000)
         xprslctdMenu.PerformClick()
         UnSlctlMenu.PerformClick()
     End Sub
 
-    Private Sub DestinationFoldr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xprslctdMenu.Click
+    Private Sub xprslctdMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xprslctdMenu.Click
         On Error GoTo handler
 
         MsgBox("Please choose destination folder")
@@ -431,7 +431,7 @@ L0:
     End Sub
 
     Private Sub ClTxt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clrtxtButton.Click
-        imat.Text = ""
+        addressTextBox.Text = ""
     End Sub
 
     Private Sub ExprtSlctd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExprtSlctdMwsMenu1.Click
@@ -450,7 +450,7 @@ L0:
         ClrAlMenu.PerformClick()
     End Sub
 
-    Private Sub ClrAlMwsTextBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClrAlMwsTextBox.Click
+    Private Sub ClrSlctdMwsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClrSlctdMwsMenu.Click
 
 
 ' Removing a control while For Each walks the collection would break the enumerator. After each

@@ -81,14 +81,14 @@ Partial Public Class Form1
         lnksListBox.Items.Clear()
         tmpaglnksListBox.Items.Clear()
         wndwtest()
-        stprrmissions()
+        SetPermissions()
         FlowLayoutPanel1.Width = Me.Width - 15
         FlowLayoutPanel1.Height = Me.Height - 85
         FlowLayoutPanel1.VerticalScroll.Visible = True
         FlowLayoutPanel1.HorizontalScroll.Visible = True
 
-        imat.Left = Me.Width \ 2 - imat.Width \ 2 + 50
-        FrwrdButton.Left = imat.Left + imat.Width + 1
+        addressTextBox.Left = Me.Width \ 2 - addressTextBox.Width \ 2 + 50
+        FrwrdButton.Left = addressTextBox.Left + addressTextBox.Width + 1
         FlowLayoutPanel1.Left = 0
         lnksListBox.Width = Me.Width - 15
 
@@ -101,7 +101,7 @@ Partial Public Class Form1
         lnksListBox.Left = 0
         tmpaglnksListBox.Left = 0
         tmpfleListBox.Left = 0
-        clrtxtButton.Left = imat.Left - clrtxtButton.Width
+        clrtxtButton.Left = addressTextBox.Left - clrtxtButton.Width
         tmpfleListBox.Top = lnksListBox.Top + lnksListBox.Height
         tmpaglnksListBox.Top = tmpfleListBox.Top + tmpfleListBox.Height
 
@@ -167,7 +167,7 @@ Partial Public Class Form1
         Return newBitmap
     End Function
 
-    Public Sub stprrmissions()
+    Public Sub SetPermissions()
         ' A user without rights to make the folder or change its rights still gets the window.
         On Error Resume Next
         Dim folder As String = "C:\Program Files\Web Page Scraper Pro\Downloads"
@@ -248,7 +248,7 @@ Partial Public Class Form1
         ' Create instance of Microsoft Internet Controls
         For Each ie As Object In shwinds
             ' Get each instance of IE
-            If Strings.Left(ie.LocationURL, 4) = "http".ToString Then imat.Text = ie.LocationURL
+            If Strings.Left(ie.LocationURL, 4) = "http".ToString Then addressTextBox.Text = ie.LocationURL
         Next
     End Sub
 
@@ -266,7 +266,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TreeView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HideFolderListsBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         lnksListBox.Visible = False
         tmpaglnksListBox.Visible = False
         tmpfleListBox.Visible = False

@@ -28,7 +28,7 @@ Public Class PageImagesTests
                     End Try
                 End Sub) With {.IsBackground = True}
             serving.Start()
-            Form.imat.Text = $"http://127.0.0.1:{port}/site/index.html"
+            Form.addressTextBox.Text = $"http://127.0.0.1:{port}/site/index.html"
             act()
         End Using
     End Sub
@@ -59,7 +59,7 @@ Public Class PageImagesTests
 
     <Fact>
     Public Sub EmptyAddressIsRefused()
-        Form.imat.Text = ""
+        Form.addressTextBox.Text = ""
         Dim said = Answer(Sub() Form.GrbPagImgsMenuItem.PerformClick())
         Assert.EndsWith(": You must open Internet Explorer first." & vbCr & "Then click the right arrow to enter link.", said.Single())
         Assert.Empty(Pictures())

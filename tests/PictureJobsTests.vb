@@ -95,7 +95,7 @@ Public Class PictureJobsTests
         ShowDownloads("a.png", "b.png")
         Dim kept = Pictures()(1)
         Pictures()(0).BorderStyle = BorderStyle.Fixed3D
-        Form.ClrAlMwsTextBox.PerformClick()
+        Form.ClrSlctdMwsMenu.PerformClick()
         Assert.Equal({kept}, Pictures())
     End Sub
 

@@ -52,14 +52,14 @@ Public Class StartTests
         Finally
             Environment.SetEnvironmentVariable("SHELLWINDOWS", Nothing)
         End Try
-        Assert.Equal("http://localhost/page.html", Form.imat.Text)
+        Assert.Equal("http://localhost/page.html", Form.addressTextBox.Text)
     End Sub
 
     <Fact>
     Public Sub ButtonLeftOfTheAddressEmptiesIt()
-        Form.imat.Text = "http://localhost/page.html"
+        Form.addressTextBox.Text = "http://localhost/page.html"
         Form.clrtxtButton.PerformClick()
-        Assert.Equal("", Form.imat.Text)
+        Assert.Equal("", Form.addressTextBox.Text)
     End Sub
 
     <Fact>
