@@ -153,7 +153,7 @@ Partial Public Class Form1
                                 Dim bddk As Byte() = bdmydL.DownloadData(images.ToString)
                                 'Convert the byte array to a System.IO.MemoryStream
                                 Dim bdms As New MemoryStream(bddk)
-                                Dim tpImglabel As Image = New Bitmap(New MemoryStream(New WebClient().DownloadData(images.ToString())))
+                                Dim dwnldImg As Image = New Bitmap(New MemoryStream(New WebClient().DownloadData(images.ToString())))
 
                                 'Create PctrBxInside
                                 Dim PctrBxInside As New PictureBox
@@ -169,15 +169,15 @@ Partial Public Class Form1
                                         ' saves the colour one. In the Indeterminate state nothing
                                         ' is written, and the read below then finds no file or one
                                         ' left by an earlier run.
-                                        Dim grLYpctr As Bitmap = ConvertToGrayscale(tpImglabel)
-                                        grLYpctr.Save(DcnvrtdPth.ToString)
+                                        Dim grayImg As Bitmap = ConvertToGrayscale(dwnldImg)
+                                        grayImg.Save(DcnvrtdPth.ToString)
                                     End If
 
 
                                     'Otherwise, just save
                                     'the actual bitmap to the HD
                                     If paidBox.CheckState = CheckState.Checked Then
-                                        tpImglabel.Save(DcnvrtdPth.ToString)
+                                        dwnldImg.Save(DcnvrtdPth.ToString)
                                     End If
 
                                     'Capture the filestream for displaying in pictureboxes
@@ -338,9 +338,9 @@ clr:    ' Clear images from the present view
         Next
 
         'Show dialog popup
-        Dim whatever As Object = CreateObject("WScript.Shell")
+        Dim shell As Object = CreateObject("WScript.Shell")
         ' The popup closes after 2 seconds and appears even when the panel held no pictures.
-        whatever.Popup("ALL images cleared away from present view.", 2, "Operation complete")
+        shell.Popup("ALL images cleared away from present view.", 2, "Operation complete")
     End Sub
 
     Private Sub ClrSlctdImgsMenu_Click(sender As System.Object, e As System.EventArgs) Handles ClrSlctdMenuI.Click
@@ -455,28 +455,28 @@ clsc:   ' Clear images from the present view
         If VwCnvrtdByTypMenu.Text.ToString <> "By Type".ToString Then
 
             Dim ctr As Integer = 0
-            Dim zCtr As Integer = 0
-            Dim downldd As DirectoryInfo = New DirectoryInfo(cnvrts.ToString())
-            Dim FIlleINfo As FileInfo
+            Dim imgCnt As Integer = 0
+            Dim cnvrtdDir As DirectoryInfo = New DirectoryInfo(cnvrts.ToString())
+            Dim fleInfo As FileInfo
             Dim yAme As String
             'Set a zero value counter
             'for total number 
             'of files in a folder
-            Dim oSatctr As Integer = 0
+            Dim fileCnt As Integer = 0
 
             'Check the folder for contents that have 
             'the selected file extension indicated in 
             'the Converted ComboBox and count them
-            For Each FIlleINfo In downldd.GetFiles()
+            For Each fleInfo In cnvrtdDir.GetFiles()
                 yAme = Trim(VwCnvrtdByTypMenu.Text).ToString
                 ' Example: "jpg" matches "a.jpg" and "A.JPG", but a four-letter entry such as
                 ' "jpeg" never matches, since only three characters are compared.
-                If Microsoft.VisualBasic.Right(FIlleINfo.ToString, 3).ToLower = Trim(VwCnvrtdByTypMenu.Text.ToString.ToLower) Then oSatctr = oSatctr + 1
+                If Microsoft.VisualBasic.Right(fleInfo.ToString, 3).ToLower = Trim(VwCnvrtdByTypMenu.Text.ToString.ToLower) Then fileCnt = fileCnt + 1
             Next
 
             'if there are no queried extension files in a folder 
             'then notify the user and exit the method...
-            If oSatctr = 0 Then
+            If fileCnt = 0 Then
                 ' Shown when no file has the chosen extension, even if the folder holds other
                 ' files.
                 MsgBox("This folder doesn't contain files.")
@@ -488,17 +488,17 @@ clsc:   ' Clear images from the present view
             'the selected file extension indicated in 
             'the Converted ComboBox and copy them
             'to the FlowLayoutPanel1 control
-            For Each FIlleINfo In downldd.GetFiles()
+            For Each fleInfo In cnvrtdDir.GetFiles()
 
-                If Microsoft.VisualBasic.Right(FIlleINfo.ToString, 3).ToLower.ToString = Trim(VwCnvrtdByTypMenu.Text.ToString.ToLower) Then
+                If Microsoft.VisualBasic.Right(fleInfo.ToString, 3).ToLower.ToString = Trim(VwCnvrtdByTypMenu.Text.ToString.ToLower) Then
 
                     Try
                         'Create and populate a PictureBox
                         'from filestream info
                         Dim pic As New PictureBox
                         pic.SizeMode = PictureBoxSizeMode.AutoSize
-                        pic.Tag = FIlleINfo.FullName.ToString
-                        Using fstr = New FileStream(FIlleINfo.FullName.ToString, FileMode.Open, FileAccess.Read)
+                        pic.Tag = fleInfo.FullName.ToString
+                        Using fstr = New FileStream(fleInfo.FullName.ToString, FileMode.Open, FileAccess.Read)
                             pic.Image = System.Drawing.Image.FromStream(fstr)
                         End Using
                         If paidBox.CheckState = CheckState.Checked Then
@@ -514,10 +514,10 @@ clsc:   ' Clear images from the present view
                         AddHandler pic.MouseDown, AddressOf PictureBox_Click
                         'Count the number of images 
                         'in the destination folder
-                        zCtr = zCtr + 1
+                        imgCnt = imgCnt + 1
 
                     Catch ex As Exception
-                        MessageBox.Show("Cannot display the image: " + FIlleINfo.ToString + _
+                        MessageBox.Show("Cannot display the image: " + fleInfo.ToString + _
                                         ". You may not have permission to read the file, " _
                        + "or it may be corrupt." _
                        + vbLf + vbLf + "Reported error: " + ex.Message)
@@ -542,14 +542,14 @@ clsc:   ' Clear images from the present view
 
             'if there are no queried extension files in a folder 
             'then notify the user and exit the method...
-            If zCtr = 0 Then
+            If imgCnt = 0 Then
                 MsgBox("No files copied.")
                 'Notify the user if new files have been copied 
                 'successfully to the FlowLayoutPanel1 control
             Else
-                ' zCtr counts only files that loaded without error, so it can be lower than
-                ' oSatctr.
-                MsgBox(zCtr.ToString & " images tranferred.", MsgBoxStyle.Exclamation)
+                ' imgCnt counts only files that loaded without error, so it can be lower than
+                ' fileCnt.
+                MsgBox(imgCnt.ToString & " images tranferred.", MsgBoxStyle.Exclamation)
 
             End If
 

@@ -24,36 +24,36 @@ Partial Public Class Form1
                     ' The "\" check runs second, so a backslash wins over "/". For example,
                     ' "C:\tmp\ab12.tmp" has length 15 and its last "\" at 7, leaving the
                     ' 8-character "ab12.tmp".
-                    Dim PTln As Integer = Len(ic.Tag.ToString)
-                    Dim PTStr As Integer = 0
+                    Dim pstn As Integer = Len(ic.Tag.ToString)
+                    Dim ppstn As Integer = 0
                     If ic.tag.ToString.Contains("/") Then
-                        PTStr = InStrRev(ic.Tag, "/")
+                        ppstn = InStrRev(ic.Tag, "/")
                     End If
                     If ic.tag.ToString.Contains("\") Then
-                        PTStr = InStrRev(ic.Tag, "\")
+                        ppstn = InStrRev(ic.Tag, "\")
                     End If
-                    PTln = PTln - PTStr
-                    Dim hhfilepath As String = Strings.Right(ic.Tag.ToString, PTln).ToLower
-                    If Strings.Right(hhfilepath, 4).ToString = ".tmp".ToString Then
-                        hhfilepath = Strings.Right(hhfilepath, Len(hhfilepath) - InStrRev(hhfilepath, "\"))
+                    pstn = pstn - ppstn
+                    Dim flname As String = Strings.Right(ic.Tag.ToString, pstn).ToLower
+                    If Strings.Right(flname, 4).ToString = ".tmp".ToString Then
+                        flname = Strings.Right(flname, Len(flname) - InStrRev(flname, "\"))
                     End If
-                    If Strings.Right(hhfilepath, 4).ToString = ".tmp".ToString Then
+                    If Strings.Right(flname, 4).ToString = ".tmp".ToString Then
                         ' A ".tmp" name takes the chosen format as its extension, so "ab12.tmp"
                         ' with "PNG" becomes "ab12.png".
-                        hhfilepath = Strings.Left(hhfilepath, Len(hhfilepath) - 4) + "." + CnvrtAlComboBox.Text.ToString.ToLower
+                        flname = Strings.Left(flname, Len(flname) - 4) + "." + CnvrtAlComboBox.Text.ToString.ToLower
                     End If
                     ' The old extension is replaced by the chosen format, so "cat.jpeg" with
                     ' "GIF" gives "cat.gif" in the Converted folder.
-                    Dim hhledpthNOxt As Int32 = Len(hhfilepath)
-                    hhledpthNOxt = hhledpthNOxt - Len(Path.GetExtension(hhfilepath)) + 1
-                    Dim hhflpthNoXtPLUSnewvty As String = wnvdir + Strings.Left(hhfilepath, hhledpthNOxt) + CnvrtAlComboBox.Text.ToString.ToLower
+                    Dim pstn2 As Int32 = Len(flname)
+                    pstn2 = pstn2 - Len(Path.GetExtension(flname)) + 1
+                    Dim trgt As String = wnvdir + Strings.Left(flname, pstn2) + CnvrtAlComboBox.Text.ToString.ToLower
 
-                    If Strings.Right(hhfilepath, 4).ToString = ".tmp".ToString Then
-                        hhflpthNoXtPLUSnewvty = wnvdir + hhfilepath
+                    If Strings.Right(flname, 4).ToString = ".tmp".ToString Then
+                        trgt = wnvdir + flname
                     End If
                     ' An existing target is left untouched. The message appears once per such
                     ' image and the loop continues.
-                    If File.Exists(hhflpthNoXtPLUSnewvty.ToString) Then
+                    If File.Exists(trgt.ToString) Then
                         MsgBox("File already exists!", vbExclamation)
                     Else
                         Dim cnvrtimge As Image = ic.image
@@ -63,16 +63,16 @@ Partial Public Class Form1
                         ' SelectedIndex 0 to 3 map to BMP, GIF, JPEG and PNG, so the combo's item
                         ' order must match. Any other index saves nothing.
                         If CnvrtAlComboBox.SelectedIndex = 0 Then
-                            bmp.Save(hhflpthNoXtPLUSnewvty, System.Drawing.Imaging.ImageFormat.Bmp)
+                            bmp.Save(trgt, System.Drawing.Imaging.ImageFormat.Bmp)
                         End If
                         If CnvrtAlComboBox.SelectedIndex = 1 Then
-                            bmp.Save(hhflpthNoXtPLUSnewvty, System.Drawing.Imaging.ImageFormat.Gif)
+                            bmp.Save(trgt, System.Drawing.Imaging.ImageFormat.Gif)
                         End If
                         If CnvrtAlComboBox.SelectedIndex = 2 Then
-                            bmp.Save(hhflpthNoXtPLUSnewvty, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            bmp.Save(trgt, System.Drawing.Imaging.ImageFormat.Jpeg)
                         End If
                         If CnvrtAlComboBox.SelectedIndex = 3 Then
-                            bmp.Save(hhflpthNoXtPLUSnewvty, System.Drawing.Imaging.ImageFormat.Png)
+                            bmp.Save(trgt, System.Drawing.Imaging.ImageFormat.Png)
                         End If
                         bmp.Dispose()
 
@@ -89,7 +89,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' End stops the process at once, without raising the form's closing events.
     ''' </summary>
-    Private Sub xitMenuItem_Click(ByVal e As Object, ByVal ea As System.EventArgs) Handles xitMenuItem.Click
+    Private Sub xitMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles xitMenuItem.Click
 
         ' Set up the message to display to the user. 
         Dim message = "Do you want to exit now?"
@@ -122,13 +122,13 @@ Partial Public Class Form1
         Next
     End Sub
 
-    Private Sub ClrLnksLists(ByVal sndr As Object, ByVal e As EventArgs)
+    Private Sub ClrLnksLists(ByVal sender As Object, ByVal e As EventArgs)
         lnksListBox.Items.Clear()
         tmpaglnksListBox.Items.Clear()
         tmpfleListBox.Items.Clear()
     End Sub
 
-    Private Sub DltSlctdMenuItem_Click(ByVal ro As Object, ByVal rb As System.EventArgs) Handles DltSlctdMenuItem.Click
+    Private Sub DltSlctdMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DltSlctdMenuItem.Click
         ' Any error ends the whole pass. Boxes removed before it stay removed and the rest stay in
         ' the panel.
         On Error GoTo error1
@@ -172,7 +172,7 @@ error1:
         MsgBox("A deletion error has occured")
     End Sub
 
-    Private Sub DltAlMenuitem_Click(ByVal oce As Object, ByVal oea As System.EventArgs) Handles DltAlMenuitem.Click
+    Private Sub DltAlMenuitem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DltAlMenuitem.Click
         On Error GoTo error1
 dltAlpth:
         For Each ia In FlowLayoutPanel1.Controls
@@ -212,13 +212,13 @@ error1:
         MsgBox("A deletion error has occured")
     End Sub
 
-    Private Sub SlctMenu_Click(ByVal iso As Object, ByVal isu As System.EventArgs) Handles SlctMenu.Click
+    Private Sub SlctMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SlctMenu.Click
         ' The help popup closes itself after two seconds.
         CreateObject("WScript.Shell").Popup("Mouse click on image selects.", 2, "Help message")
 
     End Sub
 
-    Private Sub SlctAlMenu_Click(ByVal iso As Object, ByVal isu As System.EventArgs) Handles SlctAlMenu.Click
+    Private Sub SlctAlMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SlctAlMenu.Click
         For Each pb In FlowLayoutPanel1.Controls
             If TypeOf pb Is PictureBox Then
                 If pb.borderstyle = BorderStyle.None Then
@@ -228,7 +228,7 @@ error1:
         Next
     End Sub
 
-    Private Sub UnSlctlMenu_Click(ByVal eo As Object, ByVal ea As System.EventArgs) Handles UnSlctlMenu.Click
+    Private Sub UnSlctlMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UnSlctlMenu.Click
         For Each pb In FlowLayoutPanel1.Controls
             If TypeOf pb Is PictureBox Then
                 If pb.BorderStyle = BorderStyle.Fixed3D Then
@@ -238,7 +238,7 @@ error1:
         Next
     End Sub
 
-    Private Sub ClrSlctdView(ByVal icroe As Object, ByVal icroea As System.EventArgs)
+    Private Sub ClrSlctdView(ByVal sender As Object, ByVal e As System.EventArgs)
 
 Again:
         For Each ic In FlowLayoutPanel1.Controls
@@ -254,7 +254,7 @@ Again:
         CreateObject("WScript.Shell").Popup("Selected image(s) cleared away from present view.", 2, "Operation complete")
     End Sub
 
-    Private Sub VwAlCnvrtdMenu_Click(ByVal oc As Object, ByVal oq As System.EventArgs) Handles VwAlCnvrtdMenu.Click
+    Private Sub VwAlCnvrtdMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles VwAlCnvrtdMenu.Click
 
         ' A missing registry key forces the unpaid state; an existing key leaves paidBox as it is.
         If Registry.CurrentUser.OpenSubKey("SOFTWARE\\Web Page Scraper Pro\\TheUserIs", False) Is Nothing Then

@@ -94,22 +94,22 @@ Partial Public Class Form1
 
                     ' Greying works on a separate Bitmap copy, so the saved result does not depend
                     ' on the open stream or on the file it came from.
-                    Dim my2ndPictureBox As New Bitmap(imgobj.Image)
+                    Dim grayImg As New Bitmap(imgobj.Image)
                     Dim intX As Integer
                     Dim intY As Integer
                     Dim intAverage As Integer
 
-                    For intX = 0 To my2ndPictureBox.Width - 1
-                        For intY = 0 To my2ndPictureBox.Height - 1
+                    For intX = 0 To grayImg.Width - 1
+                        For intY = 0 To grayImg.Height - 1
                             ' CInt on R makes the sum Integer arithmetic, so adding three Byte
                             ' channels (up to 765) cannot overflow. For example, R=200, G=100,
                             ' B=30 gives 330 \ 3 = 110 in each channel.
-                            intAverage = (CInt(my2ndPictureBox.GetPixel(intX, intY).R) + my2ndPictureBox.GetPixel(intX, intY).G + my2ndPictureBox.GetPixel(intX, intY).B) \ 3
-                            my2ndPictureBox.SetPixel(intX, intY, Color.FromArgb(intAverage, intAverage, intAverage))
+                            intAverage = (CInt(grayImg.GetPixel(intX, intY).R) + grayImg.GetPixel(intX, intY).G + grayImg.GetPixel(intX, intY).B) \ 3
+                            grayImg.SetPixel(intX, intY, Color.FromArgb(intAverage, intAverage, intAverage))
                         Next
                     Next
 
-                    imgobj.Image = my2ndPictureBox
+                    imgobj.Image = grayImg
 
                     ' The stream must be closed before the delete below. Otherwise the open handle
                     ' keeps the file locked and File.Delete fails.
@@ -122,19 +122,19 @@ Partial Public Class Form1
                     End If
 
                     If FileExt.ToString.ToLower = "bmp" Then
-                        my2ndPictureBox.Save(pth, System.Drawing.Imaging.ImageFormat.Bmp)
+                        grayImg.Save(pth, System.Drawing.Imaging.ImageFormat.Bmp)
                     End If
 
                     If FileExt.ToString.ToLower = "gif" Then
-                        my2ndPictureBox.Save(pth, System.Drawing.Imaging.ImageFormat.Gif)
+                        grayImg.Save(pth, System.Drawing.Imaging.ImageFormat.Gif)
                     End If
 
                     If FileExt.ToString.ToLower = "jpg" Then
-                        my2ndPictureBox.Save(pth, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        grayImg.Save(pth, System.Drawing.Imaging.ImageFormat.Jpeg)
                     End If
 
                     If FileExt.ToString.ToLower = "png" Then
-                        my2ndPictureBox.Save(pth, System.Drawing.Imaging.ImageFormat.Png)
+                        grayImg.Save(pth, System.Drawing.Imaging.ImageFormat.Png)
                     End If
 
                 End If
@@ -191,7 +191,7 @@ handler:
     ''' Only files whose last three characters match the trimmed, lower-cased combo text are shown.
     ''' An extension of four letters can never match.
     ''' </summary>
-    Private Sub VwDwnldsBytypMenu_SelectedIndexChanged(ByVal sender1 As System.Object, ByVal e1 As System.EventArgs) Handles VwDwnldsBytypMenu.SelectedIndexChanged
+    Private Sub VwDwnldsBytypMenu_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VwDwnldsBytypMenu.SelectedIndexChanged
 
         Dim p As String = "C:\Program Files\Web Page Scraper Pro\Downloads\"
 
@@ -377,11 +377,11 @@ handler:
             If wnvrsn.Text.ToString = "64".ToString Then
                 scrndir = "C:\Program Files (x86)\Web Page Scraper Pro\Downloads\".ToString
             End If
-            Dim cManager As Integer = 0
+            Dim imgcntr As Integer = 0
             For Each cntrl In FlowLayoutPanel1.Controls
                 If TypeOf (cntrl) Is PictureBox And cntrl.BorderStyle = BorderStyle.Fixed3D Then
-                    cManager = cManager + 1
-                    If cManager > 1 Then
+                    imgcntr = imgcntr + 1
+                    If imgcntr > 1 Then
                         MsgBox("Please select only one picture.", MsgBoxStyle.Information)
                         Exit Sub
                     End If
@@ -407,12 +407,12 @@ handler:
 
         On Error GoTo L0
 
-        Dim cManager As Integer = 0
+        Dim imgcntr As Integer = 0
 
         For Each cntrl In FlowLayoutPanel1.Controls
             If TypeOf (cntrl) Is PictureBox AndAlso cntrl.BorderStyle = BorderStyle.Fixed3D Then
-                cManager = cManager + 1
-                If cManager > 1 Then
+                imgcntr = imgcntr + 1
+                If imgcntr > 1 Then
                     MsgBox("Please select only one picture.", MsgBoxStyle.Information)
                     Exit Sub
                 End If

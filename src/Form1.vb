@@ -122,27 +122,27 @@ Partial Public Class Form1
 
     Private Sub PictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim zxcv As PictureBox = DirectCast(sender, PictureBox)
+        Dim pic As PictureBox = DirectCast(sender, PictureBox)
 
         If MouseButtons.Right = Control.MouseButtons Then
 
-            zxcv.Select()
-            If zxcv.BorderStyle = Windows.Forms.BorderStyle.None Then
+            pic.Select()
+            If pic.BorderStyle = Windows.Forms.BorderStyle.None Then
 
-                zxcv.BorderStyle = BorderStyle.Fixed3D
+                pic.BorderStyle = BorderStyle.Fixed3D
 
             End If
         End If
         If MouseButtons.Left = Control.MouseButtons Then
 
-            zxcv.Select()
-            If zxcv.BorderStyle = Windows.Forms.BorderStyle.None Then
+            pic.Select()
+            If pic.BorderStyle = Windows.Forms.BorderStyle.None Then
 
-                zxcv.BorderStyle = BorderStyle.Fixed3D
+                pic.BorderStyle = BorderStyle.Fixed3D
 
-            ElseIf zxcv.BorderStyle = Windows.Forms.BorderStyle.Fixed3D Then
+            ElseIf pic.BorderStyle = Windows.Forms.BorderStyle.Fixed3D Then
 
-                zxcv.BorderStyle = Windows.Forms.BorderStyle.None
+                pic.BorderStyle = Windows.Forms.BorderStyle.None
 
             End If
 
