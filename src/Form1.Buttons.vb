@@ -54,7 +54,6 @@ Partial Public Class Form1
             ppstn = ppstn - 1
             Dim fldr As String = Microsoft.VisualBasic.Left(itm, ppstn)
             Dim sitId As String = siteTextBox.Text.ToString
-            Dim pstn3 As Integer = InStrRev(sitId, ".")
             If System.IO.Directory.Exists(FLDRPth & sitId) = False Then
                 System.IO.Directory.CreateDirectory(FLDRPth & sitId)
             End If
@@ -62,10 +61,6 @@ Partial Public Class Form1
             ' made "_", plus ".jpg", with the running count in front, so links with the same
             ' ending still get distinct files.
             Dim FileNm As String = String.Join("_", Microsoft.VisualBasic.Right(itm, 8).Split(Path.GetInvalidFileNameChars())) & ".jpg"
-            Dim Fstn As Integer = Len(itm.ToString)
-            Dim Spstn As Integer = InStrRev(itm, "/")
-            Dim Lstn As Integer = Fstn - Spstn
-            Dim Nme As String = Microsoft.VisualBasic.Right(itm.ToString, Spstn)
             ' An existing file is skipped, but itmCnts still advances below, so the number prefix
             ' always matches the link's position in the list.
             If Not System.IO.File.Exists(FLDRPth.ToString & sitId & "\" & itmCnts.ToString & FileNm.ToString) = True Then
@@ -93,7 +88,7 @@ Partial Public Class Form1
 
     Private Sub GrbLnks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If addressTextBox.Text = "" Then
-            MsgBox("You must open Internet Explorer first." & Chr(13) & "Then click the right arrow to enter link.", vbOKOnly)
+            MsgBox("You must open Internet Explorer first." & vbCr & "Then click the right arrow to enter link.", vbOKOnly)
             Exit Sub
         End If
         Dim htmlNvgte As String = addressTextBox.Text.ToString
@@ -204,7 +199,6 @@ Partial Public Class Form1
         For Each icons In FlowLayoutPanel1.Controls
             If icons.borderstyle = Windows.Forms.BorderStyle.Fixed3D Then
 
-                Dim sPctUrSv As New PictureBox
                 Dim FldRPth As String = "C:\Program Files\Web Page Scraper Pro\Converted\" 'folder path
                 If wnvrsn.Text.ToString = "64" Then
                     FldRPth = "C:\Program Files (x86)\Web Page Scraper Pro\Converted\"

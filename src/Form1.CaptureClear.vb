@@ -109,7 +109,6 @@ Partial Public Class Form1
                     ' extensions are kept. "a.png" gives ".png" and is saved, while "a.jpeg" gives
                     ' "jpeg" and is skipped without a message.
                     If Microsoft.VisualBasic.Left(tmpdx, 1).ToString = ".".ToString Then
-                        Microsoft.VisualBasic.Right(images.ToString, 3)
                         If Microsoft.VisualBasic.Left(images.ToString, 4).ToString = "http".ToString Then
                             ' Duplicates are judged by full URL, not by file name. Two URLs ending
                             ' in the same name both save to the same path, and the later one
@@ -226,8 +225,6 @@ Partial Public Class Form1
                     ' credentials to the picture's host.
                     Clientinside.UseDefaultCredentials = False
                     Clientinside.DownloadFile(images, AfileTtle.ToString)
-                    Dim docinside As HtmlAgilityPack.HtmlDocument = New HtmlAgilityPack.HtmlDocument
-                    docinside.Load(AfileTtle)
                     Dim tempIMg As Image = New Bitmap(New MemoryStream(New WebClient().DownloadData(images.ToString())))
 
                     If paidBox.CheckState = CheckState.Unchecked Then
@@ -391,10 +388,6 @@ clsc:   ' Clear images from the present view
 
             For Each filePath In OpenFileDialog1.FileNames
 
-                Dim Si = Len(filePath.ToString)
-                Si = Si - 4
-                Dim Frstlft As String = Microsoft.VisualBasic.Left(filePath.ToString, Si)
-
                 Try
 
                     Dim pic As New PictureBox
@@ -458,7 +451,6 @@ clsc:   ' Clear images from the present view
             Dim imgCnt As Integer = 0
             Dim cnvrtdDir As DirectoryInfo = New DirectoryInfo(cnvrts.ToString())
             Dim fleInfo As FileInfo
-            Dim yAme As String
             'Set a zero value counter
             'for total number 
             'of files in a folder
@@ -468,7 +460,6 @@ clsc:   ' Clear images from the present view
             'the selected file extension indicated in 
             'the Converted ComboBox and count them
             For Each fleInfo In cnvrtdDir.GetFiles()
-                yAme = Trim(VwCnvrtdByTypMenu.Text).ToString
                 ' Example: "jpg" matches "a.jpg" and "A.JPG", but a four-letter entry such as
                 ' "jpeg" never matches, since only three characters are compared.
                 If Microsoft.VisualBasic.Right(fleInfo.ToString, 3).ToLower = Trim(VwCnvrtdByTypMenu.Text.ToString.ToLower) Then fileCnt = fileCnt + 1
@@ -576,10 +567,6 @@ clsc:   ' Clear images from the present view
             Dim filePath As String
 
             For Each filePath In OpenFileDialog1.FileNames
-
-                Dim Si = Len(filePath.ToString)
-                Si = Si - 4
-                Dim Frstlft As String = Microsoft.VisualBasic.Left(filePath.ToString, Si)
 
                 Try
 

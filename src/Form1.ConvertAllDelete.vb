@@ -13,7 +13,6 @@ Partial Public Class Form1
             For Each ic In FlowLayoutPanel1.Controls
                 ' Every picture is converted, selected (Fixed3D) or not.
                 If TypeOf ic Is PictureBox Then
-                    Dim picb As New PictureBox
                     Dim wnvdir As String = "C:\Program Files\Web Page Scraper Pro\Converted\"
                     ' A "64" in wnvrsn selects the Program Files (x86) folder; any other text
                     ' keeps Program Files.
@@ -108,10 +107,6 @@ Partial Public Class Form1
 
 
     Private Sub FrwrdButton_Click(sender As Object, e As EventArgs) Handles FrwrdButton.Click
-        Dim num_browsers As Integer
-        Dim iscounter As Integer
-        Dim p As Integer = Me.Width / 2
-
         Dim collection As New SHDocVw.ShellWindows
         ' Every open shell window whose address starts with "http" overwrites addressTextBox, so with
         ' several the last one enumerated wins. If there are none, addressTextBox is unchanged.

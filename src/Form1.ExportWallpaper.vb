@@ -199,8 +199,6 @@ handler:
             p = "C:\Program Files (x86)\Web Page Scraper Pro\Downloads\"
         End If
 
-        Dim ftyp = ""
-        ftyp = VwDwnldsBytypMenu.Text.ToLower()
         Dim b As Int32 = 0
         Dim imgCnt As Integer = 0
 
@@ -210,7 +208,6 @@ handler:
         Dim fileCnt As Int32 = 0
 
         For Each sFiles In dirInfo.GetFiles
-            Dim noSpaces = Trim(VwDwnldsBytypMenu.Text).ToString.ToLower
             If Strings.Right(sFiles.ToString, 3).ToLower = Trim(VwDwnldsBytypMenu.Text.ToString.ToLower) Then
                 fileCnt += 1
             End If
@@ -391,10 +388,9 @@ handler:
                         wlppr = scrndir & Strings.Right(cntrl.tag.ToString, Len(cntrl.tag.ToString) - InStrRev(cntrl.tag, "/"))
                     End If
 
-                    ' fuWinIni 3 is SPIF_UPDATEINIFILE (1) plus SPIF_SENDCHANGE (2). The wallpaper
-                    ' is written to the user profile and the change is broadcast to running
-                    ' windows.
-                    SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, wlppr, 3)
+                    ' The wallpaper is written to the user profile and the change is broadcast to
+                    ' running windows.
+                    SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, wlppr, SPIF_UPDATEINIFILE Or SPIF_SENDWININICHANGE)
                 End If
             Next
         Catch ex As Exception

@@ -70,10 +70,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub wndwtest()
-        If System.Windows.Forms.Application.StartupPath.ToString.ToString.Contains("x86").ToString = True Then
-            wnvrsn.Text = "64".ToString
+        If Application.StartupPath.Contains("x86") Then
+            wnvrsn.Text = "64"
         Else
-            wnvrsn.Text = "32".ToString
+            wnvrsn.Text = "32"
         End If
     End Sub
 
@@ -213,7 +213,6 @@ Partial Public Class Form1
                     Directory.CreateDirectory(dir & folderName)
                 End If
 
-                Dim ext As String = Strings.Right(Entry, 3)
                 Dim rtpglngth As Integer = Len(Entry.ToString)
                 Dim strtname As Integer = InStrRev(Entry, "/")
                 Dim nmlngth As Integer = rtpglngth - strtname
@@ -243,7 +242,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub FrmtCurrntWbPgBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ypyp As Integer = CInt(Me.Width / 2)
         Dim shwinds As New SHDocVw.ShellWindows
         ' Create instance of Microsoft Internet Controls
         For Each ie As Object In shwinds
